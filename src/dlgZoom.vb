@@ -69,6 +69,8 @@ Public Class dlgZoom
 
         ' PlayBar is created here rather than in InitializeComponent. Its Location starts at x
         ' 346, just right of the Snapshot button, which spans 308 to 340.
+        ' Load runs at every ShowDialog, so the bar of the last one is taken away first.
+        Panel2.Controls.Remove(PlayBar)
         PlayBar = New MediaSlider
 
         ' The FlyOutInfo handler supplies the time text for the persistent tooltip.

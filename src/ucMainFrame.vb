@@ -190,7 +190,7 @@ Public Class ucMainFrame
                 Dim pFileName As String = dgvFiles.CurrentRow.Cells(2).Value.ToString()
                 If Not (String.IsNullOrEmpty(pFileName)) AndAlso Not (String.IsNullOrEmpty(pFolderName)) Then
 
-                    Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf("\") + 1)
+                    Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                     m_FirstPoit = True
 
                     dataChartG.Clear()
@@ -252,7 +252,7 @@ Public Class ucMainFrame
                 Dim pFileName As String = dgvFiles.CurrentRow.Cells(2).Value.ToString()
                 If Not (String.IsNullOrEmpty(pFileName)) AndAlso Not (String.IsNullOrEmpty(pFolderName)) Then
 
-                    Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf("\") + 1)
+                    Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                     dataChartG.Clear()
 
                     ParseLog(pDirectory & pFolderName.Replace("SCVR", "GPS") & ".txt")
@@ -1029,10 +1029,10 @@ Public Class ucMainFrame
                 xMars = Val(pRMC(1))
                 yMars = Val(pRMC(0))
 
-                Parse(xMars, yMars, Val(pRMC(1)), Val(pRMC(0)))
+                Parse(xMars, yMars, xMars, yMars)
 
                 ' The page's panTo takes the point as a JSON string.
-                Dim Item As String = JsonConvert.SerializeObject(New cPoint() With {.lat = CStr(pRMC(0)), .lng = CStr(pRMC(1))})
+                Dim Item As String = JsonConvert.SerializeObject(New cPoint() With {.lat = yMars, .lng = xMars})
                 wbMap.Document.InvokeScript("panTo", New Object() {Item})
 
 
@@ -1284,7 +1284,7 @@ Public Class ucMainFrame
 
         pData = m_RMC(0).Split("|")
 
-        Parse(Val(pData(1)), Val(pData(0)), Val(pData(1)), Val(pData(0)))
+        Parse(Val(pData(1)), Val(pData(0)), pData(1), pData(0))
 
         Dim pPolyline As New Polyline
         Dim pPoint As New cPoint With {.lat = pData(0), .lng = pData(1)}
@@ -1297,7 +1297,7 @@ Public Class ucMainFrame
         For nIdx As Integer = 1 To m_RMC.Count - 1
             pData = m_RMC(nIdx).Split("|")
 
-            Parse(Val(pData(1)), Val(pData(0)), Val(pData(1)), Val(pData(0)))
+            Parse(Val(pData(1)), Val(pData(0)), pData(1), pData(0))
             pPoint = New cPoint With {.lat = pData(0), .lng = pData(1)}
             pPolyline.Points.Add(pPoint)
 
@@ -1341,7 +1341,7 @@ Public Class ucMainFrame
         Dim cLat As String, [cLng] As String, cZoom As Integer
         pData = m_RMC(0).Split("|")
 
-        Parse(Val(pData(1)), Val(pData(0)), Val(pData(1)), Val(pData(0)))
+        Parse(Val(pData(1)), Val(pData(0)), pData(1), pData(0))
         pBuilder.Append(pData(0).ToString() + "," + pData(1).ToString() + "|")
         cLat = pData(0)
         [cLng] = pData(1)
@@ -1349,7 +1349,7 @@ Public Class ucMainFrame
         For nIdx As Integer = 1 To m_RMC.Count - 1
             pData = m_RMC(nIdx).Split("|")
 
-            Parse(Val(pData(1)), Val(pData(0)), Val(pData(1)), Val(pData(0)))
+            Parse(Val(pData(1)), Val(pData(0)), pData(1), pData(0))
             pBuilder.Append(pData(0).ToString() + "," + pData(1).ToString() + "|")
 
         Next
@@ -1402,7 +1402,7 @@ Public Class ucMainFrame
             Dim pFileName As String = dgvFiles.CurrentRow.Cells(2).Value.ToString()
             If Not (String.IsNullOrEmpty(pFileName)) AndAlso Not (String.IsNullOrEmpty(pFolderName)) Then
                 m_FirstPoit = True
-                Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf("\") + 1)
+                Dim pDirectory As String = IO.Path.GetDirectoryName(pFileName).Substring(0, IO.Path.GetDirectoryName(pFileName).LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
                 dataChartG.Clear()
                 TabControl1.SelectedTab = tpGoogleMap

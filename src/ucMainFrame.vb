@@ -1561,9 +1561,11 @@ Public Class ucMainFrame
         End If
     End Sub
     ''' <summary>
-    ''' Leaves the first row unhighlighted after binding.
+    ''' Leaves the first row unhighlighted after binding. Mono binds again, with new columns, when
+    ''' the grid is first shown, so Path is hidden here too.
     ''' </summary>
     Private Sub dgvFiles_DataBindingComplete(sender As Object, e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles dgvFiles.DataBindingComplete
+        dgvFiles.Columns(2).Visible = False
         If (dgvFiles.Rows.Count > 0) Then
             dgvFiles.Rows(0).Selected = False
         End If

@@ -129,13 +129,14 @@ Public Class JobTests
         Dim pZoom As Form = GetField(m_Frame, "m_DlgZoom")
         Dim pSeen As String = ""
         Later(Sub()
-                  pSeen = pZoom.Visible & " " & pZoom.Width & " " & Math.Floor(GetField(pZoom, "PLayerControl").Ctlcontrols.currentPosition)
+                  pSeen = pZoom.Visible & " " & pZoom.Width & " " & Math.Floor(GetField(pZoom, "PLayerControl").Ctlcontrols.currentPosition) &
+                      " " & CType(GetField(pZoom, "Panel2"), Control).Controls.OfType(Of MediaManeger.ucMediaSlider.MediaSlider)().Count()
                   pZoom.Close()
               End Sub)
         CallMember(Player, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
         Pump(100)
 
-        Assert.Equal("True 732 10", pSeen)
+        Assert.Equal("True 732 10 1", pSeen)
         Assert.Equal(10.0, Math.Floor(Player.Ctlcontrols.currentPosition))
         Assert.Equal(wmppsPlaying, Player.playState)
     End Sub

@@ -189,8 +189,8 @@ Namespace DashboardControl
 
         ''' <summary>
         ''' The Text is a readout of TotalCharCount characters below the centre, in ForeColor on
-        ''' BackColor, padded on the left when aligned Right. A text longer than the readout, such as the designer's name for
-        ''' the control, is not a reading and is not drawn.
+        ''' BackColor, padded on the left when aligned Right. A text longer than the readout, such as
+        ''' the designer's name for the control, is not a reading and is not drawn.
         ''' </summary>
         Public Property TextAlignment As Alignment
         Public Property TotalCharCount As Short

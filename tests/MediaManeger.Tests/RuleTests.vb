@@ -5,7 +5,7 @@ Imports System.Globalization
 ''' seek bar's arithmetic, the G-sensor chart and the gauges' indexed slots.
 ''' </summary>
 Public Class RuleTests
-    Inherits ProgramAccess
+    Inherits ClipTests
 
     <Theory>
     <InlineData("$GPGGA,123519,2503.1234,N", Nothing)>
@@ -104,53 +104,46 @@ Public Class RuleTests
 
     <Fact>
     Public Sub SearchMediaFiles_ListsMp4BeforeAviAndMarksReadOnlyFiles()
-        Dim pRoot As String = IO.Path.Combine(IO.Path.GetTempPath(), "RuleTests" & Guid.NewGuid().ToString("N"))
-        Dim pMixed As String = IO.Path.Combine(pRoot, "mixed")
+        Dim pMixed As String = IO.Path.Combine(m_Folder, "mixed")
         IO.Directory.CreateDirectory(IO.Path.Combine(pMixed, "sub.mp4"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(pRoot, "vga"))
-        Try
-            WriteClip(IO.Path.Combine(pMixed, "a.mp4"), 10)
-            WriteClip(IO.Path.Combine(pMixed, "ro.mp4"), 10)
-            IO.File.SetAttributes(IO.Path.Combine(pMixed, "ro.mp4"), IO.FileAttributes.ReadOnly)
-            IO.File.WriteAllBytes(IO.Path.Combine(pMixed, "empty.mp4"), New Byte() {})
-            WriteClip(IO.Path.Combine(pMixed, "b.avi"), 10)
-            WriteClip(IO.Path.Combine(pMixed, "sub.mp4", "c.mp4"), 10)
-            WriteClip(IO.Path.Combine(pRoot, "vga", "v.avi"), 10)
-            Dim pTable As Data.DataTable = GetField(m_Frame, "m_DataTable")
-            Dim pReverse As Control = GetField(m_Frame, "Reversebtn")
+        IO.Directory.CreateDirectory(IO.Path.Combine(m_Folder, "vga"))
+        WriteClip(IO.Path.Combine(pMixed, "a.mp4"), 10)
+        WriteClip(IO.Path.Combine(pMixed, "ro.mp4"), 10)
+        IO.File.SetAttributes(IO.Path.Combine(pMixed, "ro.mp4"), IO.FileAttributes.ReadOnly)
+        IO.File.WriteAllBytes(IO.Path.Combine(pMixed, "empty.mp4"), New Byte() {})
+        WriteClip(IO.Path.Combine(pMixed, "b.avi"), 10)
+        WriteClip(IO.Path.Combine(pMixed, "sub.mp4", "c.mp4"), 10)
+        WriteClip(IO.Path.Combine(m_Folder, "vga", "v.avi"), 10)
+        Dim pTable As Data.DataTable = GetField(m_Frame, "m_DataTable")
+        Dim pReverse As Control = GetField(m_Frame, "Reversebtn")
 
-            SetField(m_Frame, "m_VGA", True)
-            CallMember(m_Frame, "SearchMediaFiles", pMixed)
-            Dim pRows As New List(Of String)
-            For Each pRow As Data.DataRow In pTable.Rows
-                pRows.Add(pRow("Filename") & " " & pRow("Type"))
-            Next
-            pRows.Sort()
-            Assert.Equal(New String() {"a NORMAL", "c NORMAL", "ro EVENT"}, pRows)
-            Assert.False(GetField(m_Frame, "m_VGA"))
-            Assert.True(pReverse.Enabled)
+        SetField(m_Frame, "m_VGA", True)
+        CallMember(m_Frame, "SearchMediaFiles", pMixed)
+        Dim pRows As New List(Of String)
+        For Each pRow As Data.DataRow In pTable.Rows
+            pRows.Add(pRow("Filename") & " " & pRow("Type"))
+        Next
+        pRows.Sort()
+        Assert.Equal(New String() {"a NORMAL", "c NORMAL", "ro EVENT"}, pRows)
+        Assert.False(GetField(m_Frame, "m_VGA"))
+        Assert.True(pReverse.Enabled)
 
-            pTable.Clear()
-            CallMember(m_Frame, "SearchMediaFiles", IO.Path.Combine(pRoot, "vga"))
-            Assert.Equal("v", pTable.Rows(0)("Filename"))
-            Assert.True(GetField(m_Frame, "m_VGA"))
-            Assert.False(pReverse.Enabled)
-        Finally
-            IO.Directory.Delete(pRoot, True)
-        End Try
+        pTable.Clear()
+        CallMember(m_Frame, "SearchMediaFiles", IO.Path.Combine(m_Folder, "vga"))
+        Assert.Equal("v", pTable.Rows(0)("Filename"))
+        Assert.True(GetField(m_Frame, "m_VGA"))
+        Assert.False(pReverse.Enabled)
     End Sub
 
     ''' <summary>
     ''' Opens a clip of the given length in the main player and holds it paused.
     ''' </summary>
     Private Function OpenPaused(ByVal pSeconds As Integer) As AxWMPLib.AxWindowsMediaPlayer
-        Dim pPlayer As AxWMPLib.AxWindowsMediaPlayer = GetField(m_Frame, "PLayerControl")
-        Dim pFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "RuleTests" & pSeconds & ".mp4")
+        Dim pFile As String = IO.Path.Combine(m_Folder, "RuleTests" & pSeconds & ".mp4")
         WriteClip(pFile, pSeconds)
-        pPlayer.URL = pFile
-        pPlayer.Ctlcontrols.pause()
-        IO.File.Delete(pFile)
-        Return pPlayer
+        Player.URL = pFile
+        Player.Ctlcontrols.pause()
+        Return Player
     End Function
 
     <Fact>

@@ -440,6 +440,8 @@ Public Class dlgZoom
                 bmp.Save(.FileName, ImageFormat.Jpeg)
             End If
         End With
+        g.Dispose()
+        bmp.Dispose()
     End Sub
     Private Sub Snapshotbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Snapshotbtn.Click
         ' Pausing first keeps the captured frame and the position string in the file name on the

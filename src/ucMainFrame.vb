@@ -208,13 +208,13 @@ Public Class ucMainFrame
             Else
 
                 ' For MP4 clips, one log holds both GPS and G-sensor lines. Its path is the clip
-                ' path with every "mp4" replaced by "ifo".
+                ' path with every "mp4", in any case, replaced by "ifo".
                 If Not (dgvFiles.CurrentRow.Cells(2).Value Is Nothing) Then
                     m_FirstPoit = True
 
                     dataChartG.Clear()
 
-                    ParseLog(dgvFiles.CurrentRow.Cells(2).Value.ToString().Replace("mp4", "ifo"))
+                    ParseLog(Replace(dgvFiles.CurrentRow.Cells(2).Value.ToString(), "mp4", "ifo", Compare:=CompareMethod.Text))
 
                     PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value
                     m_DlgZoom.PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value
@@ -267,7 +267,7 @@ Public Class ucMainFrame
 
                     dataChartG.Clear()
 
-                    ParseLog(dgvFiles.CurrentRow.Cells(2).Value.ToString().Replace("mp4", "ifo"))
+                    ParseLog(Replace(dgvFiles.CurrentRow.Cells(2).Value.ToString(), "mp4", "ifo", Compare:=CompareMethod.Text))
 
                     PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value
                     m_DlgZoom.PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value
@@ -535,6 +535,7 @@ Public Class ucMainFrame
                     m_DlgZoom.PLayerControl.Ctlcontrols.play()
                     m_DlgZoom.PLayerControl.Ctlcontrols.currentPosition = PLayerControl.Ctlcontrols.currentPosition
                     m_DlgZoom.PLayerControl.fullScreen = False
+                    RemoveHandler m_DlgZoom.PLayerControl.MouseDownEvent, AddressOf m_DlgZoom.PLayerControl_MouseDownEvent
                     AddHandler m_DlgZoom.PLayerControl.MouseDownEvent, AddressOf m_DlgZoom.PLayerControl_MouseDownEvent
 
                     If (PLayerControl.playState = WMPLib.WMPPlayState.wmppsPaused) Then
@@ -1021,7 +1022,7 @@ Public Class ucMainFrame
             End If
 
             'RMC more than gsensor
-            If (_MapOn) AndAlso (pCurSeconds >= 0) AndAlso (pCurSeconds <= m_RMC.Count - 1) Then
+            If (pCurSeconds >= 0) AndAlso (pCurSeconds <= m_RMC.Count - 1) Then
 
                 ' Record layout from GetRMC: latitude|longitude|speed in km/h|heading.
                 Dim pRMC() As String = m_RMC(pCurSeconds).Split("|")
@@ -1033,7 +1034,7 @@ Public Class ucMainFrame
 
                 ' The page's panTo takes the point as a JSON string.
                 Dim Item As String = JsonConvert.SerializeObject(New cPoint() With {.lat = yMars, .lng = xMars})
-                wbMap.Document.InvokeScript("panTo", New Object() {Item})
+                If (_MapOn) Then wbMap.Document.InvokeScript("panTo", New Object() {Item})
 
 
                 Dim pSpeed As Integer = CInt(Val(pRMC(2)))
@@ -1423,7 +1424,7 @@ Public Class ucMainFrame
                 dataChartG.InitialHeight = 4
                 TabControl1.SelectedTab = tpGoogleMap
                 dataChartG.Clear()
-                ParseLog(dgvFiles.CurrentRow.Cells(2).Value.ToString().Replace("mp4", "ifo"))
+                ParseLog(Replace(dgvFiles.CurrentRow.Cells(2).Value.ToString(), "mp4", "ifo", Compare:=CompareMethod.Text))
 
                 PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value
                 m_DlgZoom.PLayerControl.URL = dgvFiles.CurrentRow.Cells(2).Value

@@ -226,6 +226,10 @@ Partial Public Class DataChart
         End If
         If Me.ChartType = ChartType.Stick Then
             penX = New Pen(Me.LineXColor, 2)
+            penY = New Pen(Me.LineYColor, 2)
+            penZ = New Pen(Me.LineZColor, 2)
+            ' Sticks start at the right edge with the newest sample and run leftwards.
+            x1 = rect.Width
             For i As Integer = n - 1 To 0 Step -1
                 x2 = x1 - (2 * (n - i))
                 If x2 <= 0 Then Exit For
@@ -278,21 +282,21 @@ Partial Public Class DataChart
                 x2 = x1 + (2 * (n - i))
 
                 y2 = CInt(Fix(y1 - factorX * Convert.ToDouble(_arrayListX.Item(i))))
-                arrayPoint.SetValue(New Point(x0, y0), i)
+                arrayPoint.SetValue(New Point(x2, y2), i)
                 x0 = x2
                 y0 = y2
 
                 x2 = x1 + (2 * (n - i))
 
                 y2 = CInt(Fix(y1 - factorY * Convert.ToDouble(_arrayListY.Item(i))))
-                arrayPointY.SetValue(New Point(xx0, yy0), i)
+                arrayPointY.SetValue(New Point(x2, y2), i)
                 xx0 = x2
                 yy0 = y2
 
                 x2 = x1 + (2 * (n - i))
 
                 y2 = CInt(Fix(y1 - factorZ * Convert.ToDouble(_arrayListZ.Item(i))))
-                arrayPointZ.SetValue(New Point(xxx0, yyy0), i)
+                arrayPointZ.SetValue(New Point(x2, y2), i)
                 xxx0 = x2
                 yyy0 = y2
             Next i
@@ -305,6 +309,10 @@ Partial Public Class DataChart
             End If
 
         End If
+        If penGrid IsNot Nothing Then penGrid.Dispose()
+        If penX IsNot Nothing Then penX.Dispose()
+        If penY IsNot Nothing Then penY.Dispose()
+        If penZ IsNot Nothing Then penZ.Dispose()
     End Sub
 End Class
 End Namespace

@@ -118,6 +118,13 @@ Public Class JobTests
         Assert.Equal("X:16 Y:-8 Z:0", GetField(m_Frame, "lblX").Text & " " & GetField(m_Frame, "lblY").Text & " " & GetField(m_Frame, "lblZ").Text)
         Dim pMarker As PointF = GetField(GetField(m_Frame, "wbMap").Document, "m_Marker")
         Assert.Equal(121.5517, pMarker.X, 3)
+
+        ' The gauges and labels follow the log also when the map page is off.
+        SetField(m_Frame, "_MapOn", False)
+        Press("Pausebtn")
+        Player.Ctlcontrols.currentPosition = 0
+        CallMember(m_Frame, "InfoTimer_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("19 Km/h", GetField(m_Frame, "lblSpeed").Text)
     End Sub
 
     <Fact>

@@ -189,6 +189,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub DataChart_StickChartDrawsTheNewestSampleAtTheRightEdge()
+        Dim pChart As New MediaManeger.SystemMonitor.DataChart With {.Size = New Size(100, 50)}
+        pChart.UpdateChart(500, 500, 500)
+        Using pBitmap As New Bitmap(100, 50), pGraphics As Graphics = Graphics.FromImage(pBitmap)
+            CallMember(pChart, "OnPaint", New PaintEventArgs(pGraphics, pChart.ClientRectangle))
+            Assert.Equal(Color.Blue.ToArgb(), pBitmap.GetPixel(98, 45).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DashboardView_IndexedPropertiesUseTheNamedSlot()
         Dim pSpeed As MediaManeger.DashboardControl.DashboardView = GetField(m_Frame, "DashboardView1")
         pSpeed.Range_Idx = 2

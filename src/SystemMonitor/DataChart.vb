@@ -283,22 +283,16 @@ Partial Public Class DataChart
 
                 y2 = CInt(Fix(y1 - factorX * Convert.ToDouble(_arrayListX.Item(i))))
                 arrayPoint.SetValue(New Point(x2, y2), i)
-                x0 = x2
-                y0 = y2
 
                 x2 = x1 + (2 * (n - i))
 
                 y2 = CInt(Fix(y1 - factorY * Convert.ToDouble(_arrayListY.Item(i))))
                 arrayPointY.SetValue(New Point(x2, y2), i)
-                xx0 = x2
-                yy0 = y2
 
                 x2 = x1 + (2 * (n - i))
 
                 y2 = CInt(Fix(y1 - factorZ * Convert.ToDouble(_arrayListZ.Item(i))))
                 arrayPointZ.SetValue(New Point(x2, y2), i)
-                xxx0 = x2
-                yyy0 = y2
             Next i
 
             ' After the n = 0 exit this is always true, and DrawLines needs at least two points.

@@ -13,11 +13,11 @@ Public Class dlgZoom
     ''' </summary>
     Public ReadOnly Property currentPosition As Integer
         Get
-            Return currentPositionO
+            Return m_CurrentPosition
         End Get
     End Property
 
-    Private currentPositionO As Integer
+    Private m_CurrentPosition As Integer
 
     ''' <summary>
     ''' When True, the Playing state is paused at once and the main timers stopped, and the Ready
@@ -86,7 +86,7 @@ Public Class dlgZoom
         PlayBar.ButtonAccentColor = System.Drawing.Color.Blue
         PlayBar.ButtonBorderColor = System.Drawing.Color.Navy
         PlayBar.ButtonColor = System.Drawing.Color.Blue
-        PlayBar.ButtonCornerRadius = Convert.ToUInt32(4)
+        PlayBar.ButtonCornerRadius = 4UI
         PlayBar.ButtonSize = New System.Drawing.Size(8, 10)
         PlayBar.ButtonStyle = MediaSlider.ButtonType.RoundedRectOverlap
         PlayBar.ContextMenuStrip = Nothing
@@ -153,7 +153,7 @@ Public Class dlgZoom
         frmMediaManager.UcMainFrame1.dlgPlaying = False
         ' CType to Integer rounds to the nearest whole second, with halves going to the even
         ' number: 12.5 gives 12 and 13.5 gives 14.
-        currentPositionO = CType(PLayerControl.Ctlcontrols.currentPosition, Integer)
+        m_CurrentPosition = CType(PLayerControl.Ctlcontrols.currentPosition, Integer)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         PLayerControl.Ctlcontrols.pause()
     End Sub

@@ -850,9 +850,9 @@ Public Class ucMainFrame
     Private Sub PlayBar_Scrolled(ByVal sender As Object, ByVal e As EventArgs) Handles PlayBar.Scrolled
         Try
             If Not (PLayerControl.currentMedia.duration = 0) Then
-                Dim j As Double = Convert.ToDouble(PlayBar.Value) / 100
-                Dim pMilliSeconds As Integer = Convert.ToInt32(PLayerControl.currentMedia.duration * 1000) * j / 1000
-                PLayerControl.Ctlcontrols.currentPosition = pMilliSeconds
+                Dim pFraction As Double = Convert.ToDouble(PlayBar.Value) / 100
+                Dim pSeconds As Integer = Convert.ToInt32(PLayerControl.currentMedia.duration * 1000) * pFraction / 1000
+                PLayerControl.Ctlcontrols.currentPosition = pSeconds
             Else
                 PlayBar.Value = 0
             End If
@@ -895,15 +895,15 @@ Public Class ucMainFrame
     Private Sub PlayBar_FlyOutInfo(ByRef data As String)
 
         If Not (PLayerControl.currentMedia Is Nothing) Then
-            Dim pSpanMilliSeconds As UInt32
+            Dim pSpanTotalSeconds As UInt32
             If (m_dlgPlaying) Then
-                pSpanMilliSeconds = Convert.ToInt32(m_DlgZoom.PLayerControl.Ctlcontrols.currentPosition)
+                pSpanTotalSeconds = Convert.ToInt32(m_DlgZoom.PLayerControl.Ctlcontrols.currentPosition)
             Else
-                pSpanMilliSeconds = Convert.ToInt32(PLayerControl.Ctlcontrols.currentPosition)
+                pSpanTotalSeconds = Convert.ToInt32(PLayerControl.Ctlcontrols.currentPosition)
             End If
 
-            Dim pSpanSeconds As Integer = pSpanMilliSeconds Mod 60
-            Dim pSpanMinutes As Integer = pSpanMilliSeconds \ 60
+            Dim pSpanSeconds As Integer = pSpanTotalSeconds Mod 60
+            Dim pSpanMinutes As Integer = pSpanTotalSeconds \ 60
             data = String.Format("{0}:{1:00}", pSpanMinutes, pSpanSeconds)
         Else
             data = "0:00"

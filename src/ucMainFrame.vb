@@ -352,7 +352,6 @@ Public Class ucMainFrame
             Using sr As New IO.StreamReader(pFile)
                 Try
                     Dim Content As String = sr.ReadToEnd()
-                    Dim pData() As String = Content.Split(vbLf)
 
 
                     ' Any text that is not a digit separates values, so only runs of digits are
@@ -1178,9 +1177,9 @@ Public Class ucMainFrame
     ''' read as 0. Returns Nothing when there is no GSENS sentence or it has too few fields.
     ''' </summary>
     Private Function GetGENSE(ByVal pData As String) As String
-        Dim pI As Integer = 4
+        Dim pFieldCount As Integer = 4
         If (m_VGA) Then
-            pI = 5
+            pFieldCount = 5
         End If
 
         If (pData.IndexOf("$GSENS") < 0) Then
@@ -1200,11 +1199,11 @@ Public Class ucMainFrame
 
         ' Or evaluates both sides, but pGSENSE cannot be Nothing here. The line contains $GSENS,
         ' so one split segment always matches.
-        If (pGSENSE Is Nothing) Or (pGSENSE.Length < pI) Then
+        If (pGSENSE Is Nothing) Or (pGSENSE.Length < pFieldCount) Then
             Return Nothing
         End If
 
-        For i As Integer = 1 To pI - 1
+        For i As Integer = 1 To pFieldCount - 1
             Dim pT As Integer = IIf(String.IsNullOrEmpty(pGSENSE(i)), 0, Val(pGSENSE(i)))
             pBuilder.Append(pT & "|")
         Next
@@ -1354,8 +1353,7 @@ Public Class ucMainFrame
             pBuilder.Append(pData(0).ToString() + "," + pData(1).ToString() + "|")
 
         Next
-        Dim X As String = pBuilder.ToString().TrimEnd("|"c)
-        wbMap.Document.GetElementById("encoded_points").SetAttribute("value", X)
+        wbMap.Document.GetElementById("encoded_points").SetAttribute("value", pBuilder.ToString().TrimEnd("|"c))
         If (m_FirstPoit) Then
             wbMap.Document.GetElementById("center_lat").SetAttribute("value", cLat)
             wbMap.Document.GetElementById("center_lng").SetAttribute("value", [cLng])

@@ -7,7 +7,7 @@ Public Class JobTests
     Inherits ClipTests
 
     <Fact>
-    Public Sub J1_StartLoadsTheGaugesAndTheMapAndClosesTheEmptyZoomDialog()
+    Public Sub StartLoadsTheGaugesAndTheMapAndClosesTheEmptyZoomDialog()
         Assert.Equal(FormBorderStyle.None, m_Form.FormBorderStyle)
         Assert.Equal(New Single() {90, 150, 240, 0, 0}, GetField(m_Frame, "DashboardView1").RangesEndValue)
         Assert.Equal("北", GetField(m_Frame, "DashboardView2").CapsText(0))
@@ -16,7 +16,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J2_FolderButtonListsTheClipsWithReadOnlyOnesAsEvents()
+    Public Sub FolderButtonListsTheClipsWithReadOnlyOnesAsEvents()
         WriteClip(m_Folder & "/FILE0001.mp4", 10)
         WriteClip(m_Folder & "/FILE0002.mp4", 10)
         IO.File.SetAttributes(m_Folder & "/FILE0002.mp4", IO.FileAttributes.ReadOnly)
@@ -36,7 +36,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J3_ClickingARowReadsTheAviLogsDrawsTheRouteAndPlays()
+    Public Sub ClickingARowReadsTheAviLogsDrawsTheRouteAndPlays()
         IO.Directory.CreateDirectory(m_Folder & "/Video")
         WriteClip(m_Folder & "/Video/SCVR0001.avi", 30)
         IO.File.WriteAllLines(m_Folder & "/GPS0001.txt", {RMC(0), RMC(1)})
@@ -55,7 +55,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J4_TransportButtonsDriveThePlayerAndTheClipsFollowEachOther()
+    Public Sub TransportButtonsDriveThePlayerAndTheClipsFollowEachOther()
         For i As Integer = 1 To 3
             WriteMp4("FILE000" & i, 60, Enumerable.Repeat(RMC(0), i).ToArray())
         Next
@@ -86,7 +86,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J5_PressingTheSeekBarSeeksPausesWhileHeldAndShowsTheTime()
+    Public Sub PressingTheSeekBarSeeksPausesWhileHeldAndShowsTheTime()
         WriteMp4("FILE0001", 244)
         ClickRow(0)
         Pump(100)
@@ -105,7 +105,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J6_EachSecondOfPlayShowsThatSecondsRecord()
+    Public Sub EachSecondOfPlayShowsThatSecondsRecord()
         WriteMp4("FILE0001", 60, RMC(0), "$GSENS,1,2,3", RMC(1), "$GSENS,16,-8,0")
         ClickRow(0)
         Pump(1300)
@@ -128,7 +128,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J8_ClickingThePlayingPlayerOpensTheZoomWindowAndTakesItsPositionBack()
+    Public Sub ClickingThePlayingPlayerOpensTheZoomWindowAndTakesItsPositionBack()
         WriteMp4("FILE0001", 60)
         ClickRow(0)
         Pump(100)
@@ -149,7 +149,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J9_SnapshotSavesAJpegUnderTheClipNameAndPosition()
+    Public Sub SnapshotSavesAJpegUnderTheClipNameAndPosition()
         WriteMp4("FILE0001", 60)
         ClickRow(0)
         Pump(100)
@@ -175,7 +175,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J10_ButtonsSwapTheirImagesTheTitleDragsAndCloseStopsAll()
+    Public Sub ButtonsSwapTheirImagesTheTitleDragsAndCloseStopsAll()
         Dim pResources As Reflection.FieldInfo = GetType(MediaManeger.ucMainFrame).Assembly.GetType("MediaManeger.My.Resources.Resources").GetField("resourceMan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         pResources.SetValue(Nothing, New NamedResources)
         Try
@@ -234,14 +234,14 @@ Public Class JobTests
 End Class
 
 ''' <summary>
-''' J7 alone: its main form starts with a Mars2Wgs.txt beside the program.
+''' The correction alone: its main form starts with a Mars2Wgs.txt beside the program.
 ''' </summary>
 Public Class MarsTableJobTests
     Inherits ClipTests
     Implements IClassFixture(Of MarsTable)
 
     <Fact>
-    Public Sub J7_TheTableCorrectsRouteAndPositionUntilTheMapTypeTurnsItOff()
+    Public Sub TheTableCorrectsRouteAndPositionUntilTheMapTypeTurnsItOff()
         Dim pClock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
         Do Until GetField(m_Frame, "InitTable") AndAlso GetField(m_Frame, "PanelMain").Enabled OrElse pClock.ElapsedMilliseconds > 10000
             Pump(50)
